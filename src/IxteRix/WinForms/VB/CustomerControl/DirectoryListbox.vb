@@ -11,6 +11,7 @@ Public Class DirectoryListbox
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call
+        tvwFolders.PathSeparator = Path.DirectorySeparatorChar
 
     End Sub
 
@@ -59,7 +60,7 @@ Public Class DirectoryListbox
     Private Sub tvwFolders_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvwFolders.AfterSelect
         Dim strPath As String
 
-        strPath = tvwFolders.SelectedNode.FullPath
+        strPath = tvwFolders.SelectedNode.FullPath.Replace("//", "/")
         RaiseEvent FolderSelected(strPath)
     End Sub
 
@@ -89,8 +90,9 @@ Public Class DirectoryListbox
 
         For Each objFolder In vntFolders
             ' Drive roots such as "C:\" are stored as "C:" so FullPath joins children with a
-            ' single backslash ("C:" + "\" + "Windows"). GetDriveIcon also needs this form for the
-            ' WMI deviceid.
+            ' single separator ("C:" + "\" + "Windows"). GetDriveIcon also needs this form for the
+            ' WMI deviceid. The root "/" keeps its text, and the "//" that FullPath then gives its
+            ' children is folded back to "/" wherever a path is taken from a node.
             If objFolder.EndsWith("\") Then objFolder = objFolder.TrimEnd(New Char() {"\"})
 
             objNode = New TreeNode(objFolder)
@@ -147,8 +149,8 @@ Public Class DirectoryListbox
         Dim strPath As String
 
         Try
-            strPath = objNode.FullPath
-            ' "C:" alone means the drive's current directory, so the root backslash is added back
+            strPath = objNode.FullPath.Replace("//", "/")
+            ' "C:" alone means the drive's current directory, so the root separator is added back
             ' before listing.
             If strPath.EndsWith(":") Then strPath &= "\"
 
@@ -204,7 +206,7 @@ Public Class DirectoryListbox
             ' This also drops earlier children, so every expand reloads the folder list.
             .Nodes.Clear()
 
-            strPath = .FullPath
+            strPath = .FullPath.Replace("//", "/")
 
             If strPath.EndsWith(":") Then strPath &= "\"
 
@@ -213,7 +215,7 @@ Public Class DirectoryListbox
             For Each objFolder In vtntFolders
                 ' Only the last path segment becomes the node text; the full path comes from the
                 ' node chain.
-                vtntName = objFolder.Split(New Char() {"\"})
+                vtntName = objFolder.Split(New Char() {Path.DirectorySeparatorChar})
 
                 objNode = New TreeNode(vtntName(vtntName.Length - 1))
                 With objNode
@@ -236,7 +238,7 @@ Public Class DirectoryListbox
         ' Only the first dropped path is moved, and it goes into the selected node rather than the
         ' node under the pointer.
         strPath = CType(e.Data.GetData(DataFormats.FileDrop, True), String())(0)
-        strFolder = tvwFolders.SelectedNode.FullPath
+        strFolder = tvwFolders.SelectedNode.FullPath.Replace("//", "/")
         If strFolder.EndsWith(":") Then strFolder &= "\"
 
         File.Move(strPath, Path.Combine(strFolder, Path.GetFileName(strPath)))
