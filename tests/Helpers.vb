@@ -40,7 +40,7 @@ Friend Module Helpers
             If format Is Nothing Then
                 File.WriteAllText(Path.Combine(folder, name), name)
             Else
-                Using picture As New Bitmap(40 + names.ToList().IndexOf(name), 30)
+                Using picture As New Bitmap(40, 30)
                     picture.Save(Path.Combine(folder, name), format)
                 End Using
             End If
@@ -58,6 +58,14 @@ Friend Module Helpers
             node = node.Nodes.Cast(Of TreeNode)().Single(Function(child) child.Text = name)
         Next
         form.DirectoryListbox1.tvwFolders.SelectedNode = node
+        Return form
+    End Function
+
+    ''' <summary>Browses a new folder of the named pictures and double-clicks its first thumbnail.</summary>
+    Friend Function OpenFirstInFullView(ParamArray names() As String) As frmBrowser
+        Dim form As frmBrowser = Browse(MakeFolder(names))
+        form.lstImages.Items(0).Selected = True
+        Raise(form.lstImages, "OnDoubleClick", EventArgs.Empty)
         Return form
     End Function
 

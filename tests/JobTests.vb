@@ -67,10 +67,8 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job06_StepsByButtonKeyAndWheel()
-        Dim form As frmBrowser = Browse(MakeFolder("a.jpg", "b.jpg", "c.jpg"))
+        Dim form As frmBrowser = OpenFirstInFullView("a.jpg", "b.jpg", "c.jpg")
         Dim names() As String = Thumbnails(form)
-        form.lstImages.Items(0).Selected = True
-        Raise(form.lstImages, "OnDoubleClick", EventArgs.Empty)
         Dim view As frmFullView = form.ImageForm
 
         Raise(view.ToolBar1, "OnButtonClick", New ToolBarButtonClickEventArgs(view.tbbNext))
@@ -163,10 +161,8 @@ Public Class JobTests
 
     <Fact>
     Public Sub SteppingStaysAtEitherEnd()
-        Dim form As frmBrowser = Browse(MakeFolder("a.jpg", "b.jpg"))
+        Dim form As frmBrowser = OpenFirstInFullView("a.jpg", "b.jpg")
         Dim names() As String = Thumbnails(form)
-        form.lstImages.Items(0).Selected = True
-        Raise(form.lstImages, "OnDoubleClick", EventArgs.Empty)
         Dim view As frmFullView = form.ImageForm
 
         Raise(view.ToolBar1, "OnButtonClick", New ToolBarButtonClickEventArgs(view.tbbPrevious))
