@@ -61,9 +61,9 @@ Friend Module Helpers
         Return form
     End Function
 
-    ''' <summary>Browses a new folder of the named pictures and double-clicks its first thumbnail.</summary>
-    Friend Function OpenFirstInFullView(ParamArray names() As String) As frmBrowser
-        Dim form As frmBrowser = Browse(MakeFolder(names))
+    ''' <summary>Browses folder and double-clicks its first thumbnail.</summary>
+    Friend Function OpenFirstInFullView(ByVal folder As String) As frmBrowser
+        Dim form As frmBrowser = Browse(folder)
         form.lstImages.Items(0).Selected = True
         Raise(form.lstImages, "OnDoubleClick", EventArgs.Empty)
         Return form

@@ -54,10 +54,8 @@ Public Class JobTests
     <Fact>
     Public Sub Job05_DoubleClickOpensTheFullView()
         Dim folder As String = MakeFolder("a.gif")
-        Dim form As frmBrowser = Browse(folder)
+        Dim form As frmBrowser = OpenFirstInFullView(folder)
 
-        form.lstImages.Items(0).Selected = True
-        Raise(form.lstImages, "OnDoubleClick", EventArgs.Empty)
         Assert.True(form.ImageForm.Visible)
         Assert.Equal(folder & "/a.gif", form.ImageForm.Text)
         Assert.Equal(40, form.ImageForm.picImage.Image.Width)
@@ -67,7 +65,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job06_StepsByButtonKeyAndWheel()
-        Dim form As frmBrowser = OpenFirstInFullView("a.jpg", "b.jpg", "c.jpg")
+        Dim form As frmBrowser = OpenFirstInFullView(MakeFolder("a.jpg", "b.jpg", "c.jpg"))
         Dim names() As String = Thumbnails(form)
         Dim view As frmFullView = form.ImageForm
 
@@ -161,7 +159,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub SteppingStaysAtEitherEnd()
-        Dim form As frmBrowser = OpenFirstInFullView("a.jpg", "b.jpg")
+        Dim form As frmBrowser = OpenFirstInFullView(MakeFolder("a.jpg", "b.jpg"))
         Dim names() As String = Thumbnails(form)
         Dim view As frmFullView = form.ImageForm
 
