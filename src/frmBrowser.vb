@@ -76,18 +76,26 @@ Public Class frmBrowser
 
             For Each FileInfo In Files
                 'This IF statement excludes all files that do not have the accepted extensions and accepted extensions are
-                'all over to the LoadImages sub ".jpg", ".gif" or ".bmp"
-                If FileInfo.Extension = ".jpg" OrElse FileInfo.Extension = ".gif" Then
-                ElseIf FileInfo.Extension <> ".bmp" Then
+                'all over to the LoadImages sub ".jpg", ".gif" or ".bmp", in any case
+                If LCase(FileInfo.Extension) = ".jpg" OrElse LCase(FileInfo.Extension) = ".gif" Then
+                ElseIf LCase(FileInfo.Extension) <> ".bmp" Then
                     GoTo NextIter
                 End If
                 'Set a item varible of items to be added to the listview
                 Item = New ListViewItem
                 Item.Text = FileInfo.Name
                 'New bitmap object created out of the files is added to the treeview where the files path is the string path given
-                TempImage = New Bitmap(FileInfo.FullName)
-                'The bitmap object (the image) is added to the listview control that is named LstView
-                FileImages.Images.Add(TempImage)
+                ' An unreadable picture is reported and skipped, and the rest still load.
+                Try
+                    TempImage = New Bitmap(FileInfo.FullName)
+                Catch
+                    MessageBox.Show("Error loading image " & FileInfo.Name & ".", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    GoTo NextIter
+                End Try
+                'The bitmap object (the image) is added to the listview control that is named LstView, as a
+                'copy the size of the thumbnails, so the picture and its file are released at once
+                FileImages.Images.Add(New Bitmap(TempImage, FileImages.ImageSize))
+                TempImage.Dispose()
                 ' The list was cleared above, so the image just added is the last one and its
                 ' index matches this item.
                 Item.ImageIndex = FileImages.Images.Count - 1
@@ -108,7 +116,8 @@ NextIter:
         'On the change of a listview item in the listview control called lstImages
         Try
 
-            'Set picure box to nonthing(or empty)
+            'Set picure box to nonthing(or empty), releasing the last preview
+            If Not picPreview.Image Is Nothing Then picPreview.Image.Dispose()
             picPreview.Image = Nothing
             ' Selecting an item always refreshes CurrentFilePath, and double-click and
             ' next/previous read it from here. With no selection, Item(0) throws, the preview
@@ -119,7 +128,9 @@ NextIter:
 
             ' The thumbnail is stretched to the box size (296 x 232) without keeping the picture's
             ' aspect ratio.
+            Dim FullImage As Image = picPreview.Image
             picPreview.Image = picPreview.Image.GetThumbnailImage(picPreview.Width, picPreview.Height, Nothing, IntPtr.Zero)
+            FullImage.Dispose()
 
         Catch ex As Exception
 

@@ -22,7 +22,10 @@ Public Class frmFullView
     Public Sub SetImage(ByVal PathValue As String)
 
         Try
+            ' The image shown before is released once the new one is in place.
+            Dim OldImage As Image = Me.picImage.Image
             Me.picImage.Image = Image.FromFile(PathValue)
+            If Not OldImage Is Nothing Then OldImage.Dispose()
             Me.Text = PathValue
             Me.CurrentPath = PathValue
         Catch
@@ -53,7 +56,7 @@ Public Class frmFullView
 
     Private Sub mnuBestFit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBestFit.Click
         picImage.Dock = DockStyle.Fill
-
+        picImage.SizeMode = PictureBoxSizeMode.Zoom
     End Sub
 
     Private Sub mnuStrech_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuStrech.Click

@@ -32,7 +32,7 @@ Friend Module Helpers
             Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(folder, name)))
             If name.EndsWith("/") Then Continue For
             Dim format As ImageFormat = Nothing
-            Select Case Path.GetExtension(name)
+            Select Case LCase(Path.GetExtension(name))
                 Case ".jpg" : format = ImageFormat.Jpeg
                 Case ".gif" : format = ImageFormat.Gif
                 Case ".bmp" : format = ImageFormat.Bmp

@@ -32,10 +32,12 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job03_SelectingAFolderShowsItsPictures()
-        Dim folder As String = MakeFolder("pics/a.jpg", "pics/b.gif", "pics/c.bmp", "pics/e.txt", "pics/f.png", "d.jpg")
-        Dim form As frmBrowser = Browse(Path.Combine(folder, "pics"))
+        Dim folder As String = MakeFolder("pics/a.jpg", "pics/b.gif", "pics/c.bmp", "pics/e.txt", "pics/f.png", "pics/G.JPG", "d.jpg")
+        Dim form As frmBrowser = Nothing
+        File.WriteAllText(Path.Combine(folder, "pics", "broken.jpg"), "not a picture")
 
-        Assert.Equal({"a.jpg", "b.gif", "c.bmp"}, Thumbnails(form).OrderBy(Function(name) name))
+        Assert.Equal({"Error"}, DialogsDuring(Sub() form = Browse(Path.Combine(folder, "pics"))))
+        Assert.Equal({"G.JPG", "a.jpg", "b.gif", "c.bmp"}, Thumbnails(form).OrderBy(Function(name) name, StringComparer.Ordinal))
         form.DirectoryListbox1.tvwFolders.SelectedNode = form.DirectoryListbox1.tvwFolders.SelectedNode.Parent
         Assert.Equal({"d.jpg"}, Thumbnails(form))
         Assert.Equal(1, form.FileImages.Images.Count)
@@ -68,9 +70,11 @@ Public Class JobTests
         Dim form As frmBrowser = OpenFirstInFullView(MakeFolder("a.jpg", "b.jpg", "c.jpg"))
         Dim names() As String = Thumbnails(form)
         Dim view As frmFullView = form.ImageForm
+        Dim first As Image = view.picImage.Image
 
         Raise(view.ToolBar1, "OnButtonClick", New ToolBarButtonClickEventArgs(view.tbbNext))
         Assert.EndsWith("/" & names(1), view.Text)
+        Assert.Throws(Of ArgumentException)(Function() first.Width)
         Raise(view, "OnKeyDown", New KeyEventArgs(Keys.PageDown))
         Assert.EndsWith("/" & names(2), view.Text)
         Raise(view, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 0, 0, 120))
@@ -94,6 +98,7 @@ Public Class JobTests
         Assert.Equal(DockStyle.None, view.picImage.Dock)
         view.mnuBestFit.PerformClick()
         Assert.Equal(DockStyle.Fill, view.picImage.Dock)
+        Assert.Equal(PictureBoxSizeMode.Zoom, view.picImage.SizeMode)
         view.mnuCenter.PerformClick()
         Assert.Equal(PictureBoxSizeMode.CenterImage, view.picImage.SizeMode)
         view.Dispose()
@@ -140,6 +145,9 @@ Public Class JobTests
         Raise(form.DirectoryListbox1.tvwFolders, "OnDragDrop", New DragEventArgs(drop, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
         Assert.True(File.Exists(Path.Combine(folder, "dest", "a.jpg")))
         Assert.False(File.Exists(Path.Combine(folder, "a.jpg")))
+        File.WriteAllText(Path.Combine(folder, "a.jpg"), "another a.jpg")
+        Assert.Equal({"Error"}, DialogsDuring(Sub() Raise(form.DirectoryListbox1.tvwFolders, "OnDragDrop", New DragEventArgs(drop, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))))
+        Assert.True(File.Exists(Path.Combine(folder, "a.jpg")))
         form.Dispose()
     End Sub
 
@@ -149,6 +157,8 @@ Public Class JobTests
         Dim listbox As New MelneTor.IxteRix.WinForms.VB.CustomerControl.DirectoryListbox
 
         listbox.Open(folder)
+        listbox.Size = New Size(150, 90)
+        Assert.Equal(listbox.ClientSize, listbox.tvwFolders.Size)
         Dim root As TreeNode = listbox.tvwFolders.Nodes(0)
         Assert.Equal(folder, root.Text)
         Assert.True(root.IsExpanded)

@@ -4,6 +4,8 @@
 ' codes that Win32_LogicalDisk reports.
 Namespace Global.System.Management
     Public Class ManagementObject
+        Inherits Global.System.ComponentModel.Component
+
         Private ReadOnly strPath As String
         Private ReadOnly objProperties As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
 

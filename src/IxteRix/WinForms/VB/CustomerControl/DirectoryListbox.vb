@@ -47,7 +47,7 @@ Public Class DirectoryListbox
 
 #Region "Control Events & Methods"
     Protected Overrides Sub OnResize(ByVal e As System.EventArgs)
-
+        MyBase.OnResize(e)
     End Sub
 
 #End Region
@@ -171,6 +171,7 @@ Public Class DirectoryListbox
 
         objDrive.Get()
         intDriveType = CInt(objDrive("drivetype").ToString)
+        objDrive.Dispose()
 
         Select Case intDriveType
             Case DriveTypeEnum.RemovableDisk
@@ -236,12 +237,17 @@ Public Class DirectoryListbox
         Dim strFolder As String
 
         ' Only the first dropped path is moved, and it goes into the selected node rather than the
-        ' node under the pointer.
-        strPath = CType(e.Data.GetData(DataFormats.FileDrop, True), String())(0)
-        strFolder = tvwFolders.SelectedNode.FullPath.Replace("//", "/")
-        If strFolder.EndsWith(":") Then strFolder &= "\"
+        ' node under the pointer. A move that fails (no folder selected, a file of that name already
+        ' there, a dropped folder) is reported and leaves the file where it was.
+        Try
+            strPath = CType(e.Data.GetData(DataFormats.FileDrop, True), String())(0)
+            strFolder = tvwFolders.SelectedNode.FullPath.Replace("//", "/")
+            If strFolder.EndsWith(":") Then strFolder &= "\"
 
-        File.Move(strPath, Path.Combine(strFolder, Path.GetFileName(strPath)))
+            File.Move(strPath, Path.Combine(strFolder, Path.GetFileName(strPath)))
+        Catch objEx As Exception
+            MsgBox(objEx.Message, MsgBoxStyle.Exclamation, "Error")
+        End Try
     End Sub
 
     Private Sub tvwFolders_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tvwFolders.DragEnter
