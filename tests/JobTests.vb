@@ -141,12 +141,13 @@ Public Class JobTests
         Dim folder As String = MakeFolder("dest/", "a.jpg")
         Dim form As frmBrowser = Browse(Path.Combine(folder, "dest"))
         Dim drop As New DataObject(DataFormats.FileDrop, New String() {Path.Combine(folder, "a.jpg")})
+        Dim dropOnTree As New DragEventArgs(drop, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
 
-        Raise(form.DirectoryListbox1.tvwFolders, "OnDragDrop", New DragEventArgs(drop, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+        Raise(form.DirectoryListbox1.tvwFolders, "OnDragDrop", dropOnTree)
         Assert.True(File.Exists(Path.Combine(folder, "dest", "a.jpg")))
         Assert.False(File.Exists(Path.Combine(folder, "a.jpg")))
         File.WriteAllText(Path.Combine(folder, "a.jpg"), "another a.jpg")
-        Assert.Equal({"Error"}, DialogsDuring(Sub() Raise(form.DirectoryListbox1.tvwFolders, "OnDragDrop", New DragEventArgs(drop, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))))
+        Assert.Equal({"Error"}, DialogsDuring(Sub() Raise(form.DirectoryListbox1.tvwFolders, "OnDragDrop", dropOnTree)))
         Assert.True(File.Exists(Path.Combine(folder, "a.jpg")))
         form.Dispose()
     End Sub
