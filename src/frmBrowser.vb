@@ -18,7 +18,7 @@ Public Class frmBrowser
     Friend WithEvents ImageForm As frmFullView
 
     'On Form Load
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmBrowser_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' set cursor 
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
