@@ -55,8 +55,6 @@ Public Class frmBrowser
         Dim FileInfo As System.IO.FileInfo
         Dim Files As System.IO.FileInfo()
 
-        Dim i As Integer
-
         Dim Item As ListViewItem
         Dim TempImage As Bitmap
         Try
@@ -103,7 +101,6 @@ Public Class frmBrowser
                 lstImages.Items.Add(Item)
                 'The nextiter label below
 NextIter:
-                i = i + 1
             Next
         Catch
 
