@@ -193,9 +193,9 @@ Public Class DirectoryListbox
     Private Sub LoadSubfolders(ByVal objParentNode As TreeNode)
         Dim objNode As TreeNode
         Dim objFolder As String
-        Dim vtntFolders() As String
+        Dim vntFolders() As String
         Dim strPath As String
-        Dim vtntName() As String
+        Dim vntName() As String
 
         With objParentNode
 
@@ -211,14 +211,14 @@ Public Class DirectoryListbox
 
             If strPath.EndsWith(":") Then strPath &= "\"
 
-            vtntFolders = Directory.GetDirectories(strPath)
+            vntFolders = Directory.GetDirectories(strPath)
 
-            For Each objFolder In vtntFolders
+            For Each objFolder In vntFolders
                 ' Only the last path segment becomes the node text; the full path comes from the
                 ' node chain.
-                vtntName = objFolder.Split(New Char() {Path.DirectorySeparatorChar})
+                vntName = objFolder.Split(New Char() {Path.DirectorySeparatorChar})
 
-                objNode = New TreeNode(vtntName(vtntName.Length - 1))
+                objNode = New TreeNode(vntName(vntName.Length - 1))
                 With objNode
                     .ImageIndex = ImageIndexEnum.ClosedFolder
                     .SelectedImageIndex = .ImageIndex
