@@ -170,7 +170,7 @@ Public Class DirectoryListbox
         Dim intDriveType As DriveTypeEnum
 
         objDrive.Get()
-        intDriveType = CInt(objDrive("drivetype").ToString)
+        intDriveType = CInt(objDrive("drivetype"))
         objDrive.Dispose()
 
         Select Case intDriveType
