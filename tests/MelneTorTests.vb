@@ -1,9 +1,9 @@
 Imports System.IO
 
-''' <summary>One test a job of ../shared/JOBS.md, numbered as there, then the rules they rest on.</summary>
-Public Class JobTests
+''' <summary>One test for each thing the program does, then the rules they rest on.</summary>
+Public Class MelneTorTests
     <Fact>
-    Public Sub Job01_StartFillsTheTreeWithTheDrives()
+    Public Sub StartFillsTheTreeWithTheDrives()
         Dim form As New frmBrowser
 
         Assert.Empty(DialogsDuring(Sub() form.Show()))
@@ -15,7 +15,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job02_ExpandListsSubfoldersAndSwitchesTheIcon()
+    Public Sub ExpandListsSubfoldersAndSwitchesTheIcon()
         Dim folder As String = MakeFolder("a/b/", "c/")
         Dim form As frmBrowser = Browse(folder)
         Dim node As TreeNode = form.DirectoryListbox1.tvwFolders.SelectedNode
@@ -31,7 +31,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job03_SelectingAFolderShowsItsPictures()
+    Public Sub SelectingAFolderShowsItsPictures()
         Dim folder As String = MakeFolder("pics/a.jpg", "pics/b.gif", "pics/c.bmp", "pics/e.txt", "pics/f.png", "pics/G.JPG", "d.jpg")
         Dim form As frmBrowser = Nothing
         File.WriteAllText(Path.Combine(folder, "pics", "broken.jpg"), "not a picture")
@@ -45,7 +45,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job04_SelectingAThumbnailFillsThePreview()
+    Public Sub SelectingAThumbnailFillsThePreview()
         Dim form As frmBrowser = Browse(MakeFolder("a.jpg"))
 
         form.lstImages.Items(0).Selected = True
@@ -54,7 +54,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job05_DoubleClickOpensTheFullView()
+    Public Sub DoubleClickOpensTheFullView()
         Dim folder As String = MakeFolder("a.gif")
         Dim form As frmBrowser = OpenFirstInFullView(folder)
 
@@ -66,7 +66,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job06_StepsByButtonKeyAndWheel()
+    Public Sub StepsByButtonKeyAndWheel()
         Dim form As frmBrowser = OpenFirstInFullView(MakeFolder("a.jpg", "b.jpg", "c.jpg"))
         Dim names() As String = Thumbnails(form)
         Dim view As frmFullView = form.ImageForm
@@ -87,7 +87,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job07_ViewModes()
+    Public Sub ViewModes()
         Dim view As New frmFullView
         view.Show()
 
@@ -105,7 +105,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job08_BrowseButtonClosesTheFullView()
+    Public Sub BrowseButtonClosesTheFullView()
         Dim view As New frmFullView
         view.Show()
 
@@ -114,7 +114,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job09_FileExitQuits()
+    Public Sub FileExitQuits()
         Dim form As frmBrowser = Nothing
         Dim program As New Threading.Thread(Sub()
                                                 form = New frmBrowser
@@ -128,7 +128,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job10_HelpAboutShowsTheAboutBox()
+    Public Sub HelpAboutShowsTheAboutBox()
         Dim form As New frmBrowser
         form.Show()
 
@@ -137,7 +137,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job11_DroppedFileMovesIntoTheSelectedFolder()
+    Public Sub DroppedFileMovesIntoTheSelectedFolder()
         Dim folder As String = MakeFolder("dest/", "a.jpg")
         Dim form As frmBrowser = Browse(Path.Combine(folder, "dest"))
         Dim drop As New DataObject(DataFormats.FileDrop, New String() {Path.Combine(folder, "a.jpg")})
@@ -153,7 +153,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job12_OpenRootsTheTreeAtAFolder()
+    Public Sub OpenRootsTheTreeAtAFolder()
         Dim folder As String = MakeFolder("a/", "b.txt")
         Dim listbox As New MelneTor.IxteRix.WinForms.VB.CustomerControl.DirectoryListbox
 
